@@ -1,0 +1,40 @@
+Imports System.Web.Security
+
+Partial Public Class UserResetPassword
+    Inherits BaseUserControl
+
+    Public ReadOnly Property RequestedUsername() As String
+        Get
+            If Request.QueryString("username") IsNot Nothing Then
+                Return Request.QueryString("username").ToString
+            End If
+            Return ""
+        End Get
+    End Property
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+    Public Overloads Overrides Sub Rebind()
+    End Sub
+
+    Protected Sub btnResetPassword_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnResetPassword.Click
+        Try
+            If Not Membership.EnablePasswordReset Then
+                Prompt("The provider settinge does not allow to reset password!", UserControlPromptTypes.Alert)
+                Exit Sub
+            End If
+            Dim user As MembershipUser = Membership.GetUser(RequestedUsername)
+            Dim pass As String
+            If Me.txtPasswordAnswer.Text.Length = 0 Then
+                pass = user.ResetPassword()
+            Else
+                pass = user.ResetPassword(Me.txtPasswordAnswer.Text)
+            End If
+            Prompt("Password has been set to: " & pass, UserControlPromptTypes.Successful)
+        Catch ex As Exception
+            RaiseError(ex)
+        End Try
+    End Sub
+End Class

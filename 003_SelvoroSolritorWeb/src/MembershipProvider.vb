@@ -209,6 +209,23 @@ Partial Public Class MembershipProvider
 
 #End Region
 
+#Region "Fields"
+    Private _service As Selvoro.Solritor.Web.MembershipProviderService.MembershipProvider
+    Private _applicationName As String
+    Private _remoteProviderName As String
+    Private _enablePasswordReset As Boolean
+    Private _enablePasswordRetrieval As Boolean
+    Private _maxInvalidPasswordAttempts As Integer
+    Private _minRequiredNonalphanumericCharacters As Integer
+    Private _minRequiredPasswordLength As Integer
+    Private _passwordAttemptWindow As Integer
+    Private _passwordFormat As System.Web.Security.MembershipPasswordFormat
+    Private _passwordStrengthRegularExpression As String
+    Private _requiresQuestionAndAnswer As Boolean
+    Private _requiresUniqueEmail As Boolean
+    Private _userIsOnlineTimeWindow As Integer
+#End Region
+
     Sub New()
         ' The proxy keeps its built-in URL unless Initialize finds a non-empty
         ' roleProviderUri.

@@ -1,0 +1,1 @@
+<%@ WebService Language="VB" CodeBehind="MembershipProvider.asmx.vb" Class="Selvoro.Solritor.Security.MembershipProvider" %>

@@ -1,0 +1,1 @@
+<%@ WebService Language="VB" CodeBehind="MembershipRole.asmx.vb" Class="Selvoro.Solritor.Security.RoleProvider" %>

@@ -45,22 +45,18 @@ Public Class RoleProvider
         End If
         'Get Settings
 
-        Dim keys As String() = _service.GetProviderSettingNames(RemoteProviderName, ApplicationName)
-        ' Names and values come from two separate calls and are paired by index, so both must
-        ' return arrays of the same length and order. For example, names {"a","b"} with values
-        ' {"1","2"} give a=1 and b=2.
-        Dim values As String() = _service.GetProviderSettingValues(RemoteProviderName, ApplicationName)
+        Dim settings As RoleProviderService.ProviderSetting() = _service.GetProviderSettings(RemoteProviderName, ApplicationName)
 
         If config Is Nothing Then
             config = New NameValueCollection
         End If
         ' A remote setting replaces any local attribute with the same key, so the web service wins
         ' over the local config.
-        For i As Integer = 0 To keys.Length - 1
-            If config(keys(i)) Is Nothing Then
-                config.Add(keys(i), values(i))
+        For Each item As RoleProviderService.ProviderSetting In settings
+            If config(item.Name) Is Nothing Then
+                config.Add(item.Name, CStr(item.Value))
             Else
-                config(keys(i)) = values(i)
+                config(item.Name) = CStr(item.Value)
             End If
         Next
 

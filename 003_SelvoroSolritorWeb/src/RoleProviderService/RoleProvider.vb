@@ -406,6 +406,12 @@ Namespace RoleProviderService
             End If
         End Sub
         
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetProviderSettings", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function GetProviderSettings(ByVal providerName As String, ByVal applicationName As String) As ProviderSetting()
+            Dim results() As Object = Me.Invoke("GetProviderSettings", New Object() {providerName, applicationName})
+            Return CType(results(0),ProviderSetting())
+        End Function
+        
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetProviderSettingNames", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function GetProviderSettingNames(ByVal providerName As String, ByVal applicationName As String) As String()
             Dim results() As Object = Me.Invoke("GetProviderSettingNames", New Object() {providerName, applicationName})

@@ -65,7 +65,7 @@ Public MustInherit Class BaseUserControl
             Case UserControlPromptTypes.Error
                 img &= "error.gif"
                 css = "errorPrompt"
-            Case UserControlPromptTypes.Info
+            Case UserControlPromptTypes.Info, UserControlPromptTypes.Successful
                 img &= "success.gif"
                 css = "successPrompt"
         End Select

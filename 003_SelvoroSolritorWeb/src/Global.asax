@@ -1,0 +1,1 @@
+<%@ Application Language="VB" Inherits="Selvoro.Solritor.Web.Global_asax" %>

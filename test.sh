@@ -2,6 +2,7 @@
 # Builds the three parts, starts the service and the admin site (start.sh), runs the tests under
 # Mono, stops both, and ends with one "N passed, N failed" line.
 cd "$(dirname "$0")"
+set -o pipefail
 dotnet build Security.sln || exit 1
 ./start.sh || exit 1
 trap './start.sh stop' EXIT
@@ -14,7 +15,7 @@ tests=tests/Security.Tests/bin/Debug/net48/Security.Tests.dll
 status=0
 : > run/tests.log
 for phase in "-notrait Phase=Last" "-trait Phase=Last"; do
-    mono "$runner" "$tests" $phase -noshadow | tee -a run/tests.log || status=1
+    timeout 1200 mono "$runner" "$tests" $phase -noshadow -noappdomain | tee -a run/tests.log || status=1
 done
 grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*' run/tests.log | awk -F'[:,] *' \
     '{ total += $2; failed += $4 + $6 } END { print total - failed " passed, " failed " failed" }'

@@ -1,7 +1,6 @@
 Imports Selvoro.Solritor.Web.MembershipProviderService
 Imports Xunit
 
-
 ''' <summary>
 ''' The running service (001) through the admin site's own SOAP proxies, at the URLs of their
 ''' settings. Every call names the application, because the service's providers are shared.

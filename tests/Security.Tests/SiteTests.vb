@@ -9,7 +9,7 @@ Public Class SiteTests
     End Function
 
     Private Shared Function Prompt(ByVal style As String, ByVal message As String) As String
-        Return "<div class=""" & style & "Prompt""><img src=""/Images/" & If(style = "success", "success", style) & ".gif"" />" & message & "</div>"
+        Return "<div class=""" & style & "Prompt""><img src=""/Images/" & style & ".gif"" />" & message & "</div>"
     End Function
 
     <Fact>

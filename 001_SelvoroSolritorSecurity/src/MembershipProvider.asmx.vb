@@ -21,6 +21,9 @@ Public Class MembershipProvider
         End If
 
         If Not applicationName Is Nothing Then
+            ' A provider of its own, made from the same configuration, serves the application asked
+            ' for, so the shared one never changes application under other requests.
+            provider = CType(ProvidersHelper.InstantiateProvider(CType(WebConfigurationManager.GetSection("system.web/membership"), MembershipSection).Providers(provider.Name), GetType(System.Web.Security.MembershipProvider)), System.Web.Security.MembershipProvider)
             provider.ApplicationName = applicationName
         End If
 
@@ -51,7 +54,9 @@ Public Class MembershipProvider
 
     <WebMethod()> _
     Public Function CreateUser(ByVal providerName As String, ByVal applicationName As String, ByVal username As String, ByVal password As String, ByVal email As String, ByVal passwordQuestion As String, ByVal passwordAnswer As String, ByVal isApproved As Boolean, ByVal providerUserKey As Object, ByRef status As System.Web.Security.MembershipCreateStatus) As MembershipUser
-        Return New MembershipUser(GetProvider(providerName, applicationName).CreateUser(username, password, email, passwordQuestion, passwordAnswer, isApproved, providerUserKey, status))
+        Dim user As System.Web.Security.MembershipUser = GetProvider(providerName, applicationName).CreateUser(username, password, email, passwordQuestion, passwordAnswer, isApproved, providerUserKey, status)
+        If user Is Nothing Then Return Nothing
+        Return New MembershipUser(user)
     End Function
 
     <WebMethod()> _
@@ -86,12 +91,16 @@ Public Class MembershipProvider
 
     <WebMethod()> _
     Public Function GetUserByUserKey(ByVal providerName As String, ByVal applicationName As String, ByVal providerUserKey As Object, ByVal userIsOnline As Boolean) As MembershipUser
-        Return New MembershipUser(GetProvider(providerName, applicationName).GetUser(providerUserKey, userIsOnline))
+        Dim user As System.Web.Security.MembershipUser = GetProvider(providerName, applicationName).GetUser(providerUserKey, userIsOnline)
+        If user Is Nothing Then Return Nothing
+        Return New MembershipUser(user)
     End Function
 
     <WebMethod()> _
     Public Function GetUserByUsername(ByVal providerName As String, ByVal applicationName As String, ByVal username As String, ByVal userIsOnline As Boolean) As MembershipUser
-        Return New MembershipUser(GetProvider(providerName, applicationName).GetUser(username, userIsOnline))
+        Dim user As System.Web.Security.MembershipUser = GetProvider(providerName, applicationName).GetUser(username, userIsOnline)
+        If user Is Nothing Then Return Nothing
+        Return New MembershipUser(user)
     End Function
 
     <WebMethod()> _

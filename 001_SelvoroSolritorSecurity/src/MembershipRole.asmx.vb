@@ -20,6 +20,9 @@ Public Class RoleProvider
         End If
 
         If Not applicationName Is Nothing Then
+            ' A provider of its own, made from the same configuration, serves the application asked
+            ' for, so the shared one never changes application under other requests.
+            provider = CType(ProvidersHelper.InstantiateProvider(CType(WebConfigurationManager.GetSection("system.web/roleManager"), RoleManagerSection).Providers(provider.Name), GetType(System.Web.Security.RoleProvider)), System.Web.Security.RoleProvider)
             provider.ApplicationName = applicationName
         End If
 

@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The running service (001) through the admin site's own SOAP proxies, at the URLs of their
-''' settings. Every call names the application, because the service's providers are shared.
+''' settings. Every call names the application it works in.
 ''' </summary>
 Public Module Service
     Public Const App As String = "/Security"

@@ -75,7 +75,7 @@ Public Class ServiceTests
         Assert.False(stored.IsApproved)
 
         Assert.True(Membership.DeleteUser(Members, App, name, True))
-        Assert.Null(Membership.GetUserByUsername(Members, App, name, False).UserName)
+        Assert.Null(Membership.GetUserByUsername(Members, App, name, False))
         Assert.False(Membership.DeleteUser(Members, App, name, True))
     End Sub
 
@@ -87,6 +87,12 @@ Public Class ServiceTests
         Assert.Equal("/Portal", Setting(settings, "applicationname"))
 
         Assert.Equal("/Portal", Setting(Roles.GetProviderSettings("PortalRoles", "/Portal"), "applicationname"))
+
+        ' A call that names another application leaves the provider on its own for the next call.
+        Membership.GetProviderSettings(Members, "/Portal")
+        Assert.Equal(App, Setting(Membership.GetProviderSettings(Members, Nothing), "applicationname"))
+        Roles.GetProviderSettings(RoleStore, "/Portal")
+        Assert.Equal(App, Setting(Roles.GetProviderSettings(RoleStore, Nothing), "applicationname"))
     End Sub
 
     <Fact>

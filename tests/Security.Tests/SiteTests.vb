@@ -164,7 +164,7 @@ Public Class SiteTests
         page.SetValue("ViewUsers1$txtUsername", prefix)
         page.Click("ViewUsers1$btnSearch")
         page.ClickInRow(prefix & "bob", "btnDelete")
-        Assert.Null(Membership.GetUserByUsername(Members, App, prefix & "bob", False).UserName)
+        Assert.Null(Membership.GetUserByUsername(Members, App, prefix & "bob", False))
         Assert.Contains(Prompt("success", "1 user found!"), page.Html)
         Assert.DoesNotContain(">" & prefix & "bob<", page.Html)
     End Sub

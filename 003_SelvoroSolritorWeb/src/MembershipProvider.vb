@@ -80,9 +80,9 @@ Partial Public Class MembershipProvider
             _service.Url = config("roleProviderUri")
         End If
 
-        ' ApplicationName is read here, before the lines below assign _applicationName from
-        ' the merged settings.
-        Dim settings As ProviderSetting() = _service.GetProviderSettings(Me.RemoteProviderName, Me.ApplicationName)
+        ' The configured applicationname, when there is one, names the application whose
+        ' settings are asked for. Without one the service answers for its own.
+        Dim settings As ProviderSetting() = _service.GetProviderSettings(Me.RemoteProviderName, config("applicationname"))
         If config Is Nothing Then
             config = New NameValueCollection
         End If
@@ -243,12 +243,12 @@ Partial Public Class MembershipProvider
         ' Must run first, because the conversions below read keys that may come only from the
         ' service.
         PrepareConfigFromWebService(config)
-        ' CBool and CInt turn a key missing from both config and service into False or 0. A
-        ' value such as "yes" or "ten" throws InvalidCastException.
-        _enablePasswordRetrieval = CBool(config("enablepasswordretrieval"))
-        _enablePasswordReset = CBool(config("enablepasswordreset"))
-        _requiresQuestionAndAnswer = CBool(config("requiresquestionandanswer"))
-        _requiresUniqueEmail = CBool(config("requiresuniqueemail"))
+        ' A key missing from both config and service gives False or 0. A value such as "yes"
+        ' or "ten" throws InvalidCastException.
+        _enablePasswordRetrieval = CBool(If(config("enablepasswordretrieval"), "False"))
+        _enablePasswordReset = CBool(If(config("enablepasswordreset"), "False"))
+        _requiresQuestionAndAnswer = CBool(If(config("requiresquestionandanswer"), "False"))
+        _requiresUniqueEmail = CBool(If(config("requiresuniqueemail"), "False"))
         _maxInvalidPasswordAttempts = CInt(config("maxinvalidpasswordattempts"))
         _passwordAttemptWindow = CInt(config("passwordattemptwindow"))
         _minRequiredPasswordLength = CInt(config("minrequiredpasswordlength"))

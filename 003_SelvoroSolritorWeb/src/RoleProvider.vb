@@ -45,7 +45,8 @@ Public Class RoleProvider
         End If
         'Get Settings
 
-        Dim settings As RoleProviderService.ProviderSetting() = _service.GetProviderSettings(RemoteProviderName, ApplicationName)
+        ' A configured applicationname names the application whose settings are asked for.
+        Dim settings As RoleProviderService.ProviderSetting() = _service.GetProviderSettings(RemoteProviderName, config("applicationname"))
 
         If config Is Nothing Then
             config = New NameValueCollection

@@ -32,7 +32,8 @@ Partial Public Class UserGetPassword
             Else
                 pass = user.GetPassword(Me.txtPasswordAnswer.Text)
             End If
-            Prompt("Password is: " & pass, UserControlPromptTypes.Successful)
+            ' The password is HTML-encoded because the message carries markup.
+            Prompt("Password is: " & Server.HtmlEncode(pass), UserControlPromptTypes.Successful)
         Catch ex As Exception
             RaiseError(ex)
         End Try

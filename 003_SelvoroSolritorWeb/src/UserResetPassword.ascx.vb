@@ -32,7 +32,8 @@ Partial Public Class UserResetPassword
             Else
                 pass = user.ResetPassword(Me.txtPasswordAnswer.Text)
             End If
-            Prompt("Password has been set to: " & pass, UserControlPromptTypes.Successful)
+            ' The password is HTML-encoded because the message carries markup.
+            Prompt("Password has been set to: " & Server.HtmlEncode(pass), UserControlPromptTypes.Successful)
         Catch ex As Exception
             RaiseError(ex)
         End Try

@@ -14,9 +14,10 @@ Partial Class DatePicker
             Return CDate(Me.txtDate.Text)
         End Get
         Set(ByVal value As DateTime)
-            ' CStr and CDate both use the current culture, so a value only reads back correctly
-            ' under the same culture.
-            Me.txtDate.Text = CStr(value)
+            ' MinValue, which the getter gives for blank text, leaves the box blank. CStr and
+            ' CDate both use the current culture, so a value only reads back correctly under the
+            ' same culture.
+            Me.txtDate.Text = If(value = DateTime.MinValue, "", CStr(value))
         End Set
     End Property
 

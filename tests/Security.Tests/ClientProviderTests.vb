@@ -33,19 +33,24 @@ Public Class ClientProviderTests
         Dim user As System.Web.Security.MembershipUser = provider.GetUser(name, False)
         Assert.Equal("PortalClient", user.ProviderName)
         Assert.Equal(name, provider.GetUser(user.ProviderUserKey, False).UserName)
+
+        Dim configured As New Selvoro.Solritor.Web.MembershipProvider
+        configured.Initialize("OtherClient", Config("remoteProviderName", "PortalMembership", "applicationName", "/Other"))
+        Assert.Equal("/Other", configured.ApplicationName)
+        Assert.Equal(7, configured.MinRequiredPasswordLength)
     End Sub
 
     <Fact>
     Public Sub C2_RoleProviderTakesTheServiceSettingsAndForwards()
         Dim provider As New Selvoro.Solritor.Web.RoleProvider
         provider.Initialize("PortalRolesClient", Config("remoteProviderName", "PortalRoles", "applicationName", "/Local"))
-        Assert.Equal("/Portal", provider.ApplicationName)
+        Assert.Equal("/Local", provider.ApplicationName)
 
         Dim role As String = Unique("c2")
         provider.CreateRole(role)
         provider.AddUsersToRoles(New String() {"someone"}, New String() {role})
         Assert.True(provider.IsUserInRole("someone", role))
-        Assert.True(Roles.RoleExists("PortalRoles", "/Portal", role))
+        Assert.True(Roles.RoleExists("PortalRoles", "/Local", role))
     End Sub
 
     <Fact>

@@ -235,10 +235,10 @@ Public Class SiteTests
     <Fact>
     Public Sub W13_UserGetPasswordShowsTheStoredPassword()
         Dim name As String = Unique("w13")
-        NewUser(name, "kept42")
+        NewUser(name, "kept<42>&")
         Dim page As New WebForm("User.aspx?username=" & name)
         page.Click("UserGetPassword1$btnGetPassword")
-        Assert.Contains(Prompt("success", "Password is: kept42"), page.Html)
+        Assert.Contains(Prompt("success", "Password is: kept&lt;42&gt;&amp;"), page.Html)
     End Sub
 
     <Fact>
@@ -247,7 +247,7 @@ Public Class SiteTests
         NewUser(name, "first1")
         Dim page As New WebForm("User.aspx?username=" & name)
         page.Click("UserResetPassword1$btnResetPassword")
-        Dim newPassword As String = Regex.Match(page.Html, "Password has been set to: (.*?)</div>").Groups(1).Value
+        Dim newPassword As String = System.Net.WebUtility.HtmlDecode(Regex.Match(page.Html, "Password has been set to: (.*?)</div>").Groups(1).Value)
         Assert.NotEmpty(newPassword)
         Assert.True(Membership.ValidateUser(Members, App, name, newPassword))
         Assert.False(Membership.ValidateUser(Members, App, name, "first1"))

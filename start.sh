@@ -1,6 +1,7 @@
 #!/bin/bash
-# Serves the web service (001) at http://localhost:1894/ and the admin site (003) at
-# http://localhost:8080/: fastcgi-mono-server4 behind nginx, both on 127.0.0.1.
+# Serves the web service (SelvoroSolritorSecurity) at http://localhost:1894/ and the admin site
+# (SelvoroSolritorWeb) at http://localhost:8080/: fastcgi-mono-server4 behind nginx, both on
+# 127.0.0.1.
 # "./start.sh stop" stops both. Build first (dotnet build Security.sln).
 set -e
 root=$(cd "$(dirname "$0")" && pwd)
@@ -19,8 +20,8 @@ stop
 [ "$1" = stop ] && exit 0
 
 mkdir -p "$run/tmp"
-service="$root/001_SelvoroSolritorSecurity/src"
-site="$root/003_SelvoroSolritorWeb/src"
+service="$root/SelvoroSolritorSecurity/src"
+site="$root/SelvoroSolritorWeb/src"
 [ -f "$service/App_Data/aspnetdb.sqlite" ] || sqlite3 "$service/App_Data/aspnetdb.sqlite" < "$service/App_Data/schema.sql"
 
 fastcgi() { # name physical-path fastcgi-port

@@ -2,7 +2,7 @@ Imports Selvoro.Solritor.Web.MembershipProviderService
 Imports Xunit
 
 ''' <summary>
-''' The running service (001) through the admin site's own SOAP proxies, at the URLs of their
+''' The running service through the admin site's own SOAP proxies, at the URLs of their
 ''' settings. Every call names the application it works in.
 ''' </summary>
 Public Module Service

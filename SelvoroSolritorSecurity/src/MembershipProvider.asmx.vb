@@ -120,8 +120,7 @@ Public Class MembershipProvider
 
     <WebMethod()> _
     Public Sub UpdateUser(ByVal providerName As String, ByVal applicationName As String, ByVal user As MembershipUser)
-        Dim provider As System.Web.Security.MembershipProvider = GetProvider(providerName, applicationName)
-        provider.UpdateUser(user.GetDefaultMembershipUser)
+        GetProvider(providerName, applicationName).UpdateUser(user.GetDefaultMembershipUser)
     End Sub
 
     <WebMethod()> _

@@ -133,9 +133,9 @@ Public Class MembershipUser
     Public Sub New()
 
     End Sub
-    Public Sub New(ByVal _membershipUser As System.Web.Security.MembershipUser)
-        If Not _membershipUser Is Nothing Then
-            With _membershipUser
+    Public Sub New(ByVal user As System.Web.Security.MembershipUser)
+        If Not user Is Nothing Then
+            With user
                 _comment = .Comment
                 _creationDate = .CreationDate
                 _email = .Email
@@ -155,13 +155,9 @@ Public Class MembershipUser
     End Sub
 
     Public Function GetDefaultMembershipUser() As System.Web.Security.MembershipUser Implements IMembershipUser.GetDefaultMembershipUser
-        Dim membershipUser As System.Web.Security.MembershipUser
-
         With Me
-            membershipUser = New System.Web.Security.MembershipUser(ProviderName, .UserName, .ProviderUserKey, .Email, .PasswordQuestion, .Comment, .IsApproved, .IsLockedOut, .CreationDate, .LastLoginDate, .LastActivityDate, .LastPasswordChangedDate, .LastLockoutDate)
+            Return New System.Web.Security.MembershipUser(ProviderName, .UserName, .ProviderUserKey, .Email, .PasswordQuestion, .Comment, .IsApproved, .IsLockedOut, .CreationDate, .LastLoginDate, .LastActivityDate, .LastPasswordChangedDate, .LastLockoutDate)
         End With
-
-        Return membershipUser
     End Function
 
 End Class

@@ -18,8 +18,8 @@ Partial Public Class MembershipProvider
             Return Nothing
         End If
 
-        Dim MembershipUser As New Selvoro.Solritor.Web.MembershipProviderService.MembershipUser
-        With MembershipUser
+        Dim serviceUser As New Selvoro.Solritor.Web.MembershipProviderService.MembershipUser
+        With serviceUser
             .Comment = user.Comment
             .CreationDate = user.CreationDate
             .Email = user.Email
@@ -36,7 +36,7 @@ Partial Public Class MembershipProvider
             .UserName = user.UserName
         End With
 
-        Return MembershipUser
+        Return serviceUser
     End Function
 
     ''' <summary>
@@ -52,17 +52,17 @@ Partial Public Class MembershipProvider
     End Function
 
     Private Function BuildUserCollection(ByVal list As Selvoro.Solritor.Web.MembershipProviderService.MembershipUser()) As System.Web.Security.MembershipUserCollection
-        Dim MembershipUserCollection As New System.Web.Security.MembershipUserCollection
+        Dim users As New System.Web.Security.MembershipUserCollection
 
         ' A Nothing array from the service gives an empty collection, so callers can enumerate
         ' the result without a null check.
         If list IsNot Nothing Then
             For Each item As Selvoro.Solritor.Web.MembershipProviderService.MembershipUser In list
-                MembershipUserCollection.Add(ConvertUser(item))
+                users.Add(ConvertUser(item))
             Next
         End If
 
-        Return MembershipUserCollection
+        Return users
     End Function
 
     ''' <summary>
@@ -70,13 +70,13 @@ Partial Public Class MembershipProvider
     ''' and non-empty, or this throws before any service call is made.
     ''' </summary>
     Private Sub PrepareConfigFromWebService(ByVal config As System.Collections.Specialized.NameValueCollection)
-        If config("remoteProviderName") Is Nothing OrElse config("remoteProviderName").ToString.Length = 0 Then
+        If config("remoteProviderName") Is Nothing OrElse config("remoteProviderName").Length = 0 Then
             Throw New System.Exception("remoteProviderName attribute did not set!")
         End If
         _remoteProviderName = config("remoteProviderName")
 
         ' An empty or absent roleProviderUri leaves the proxy on the URL it was built with.
-        If config("roleProviderUri") IsNot Nothing AndAlso config("roleProviderUri").ToString.Length > 0 Then
+        If config("roleProviderUri") IsNot Nothing AndAlso config("roleProviderUri").Length > 0 Then
             _service.Url = config("roleProviderUri")
         End If
 
@@ -100,7 +100,7 @@ Partial Public Class MembershipProvider
         If config("applicationname") Is Nothing Then
             config.Add("applicationname", "/")
         End If
-        If config("applicationname").ToString.Length = 0 Then
+        If config("applicationname").Length = 0 Then
             _applicationName = "/"
             config("applicationname") = "/"
         Else
@@ -278,13 +278,13 @@ Partial Public Class MembershipProvider
     End Function
 
     Public Overrides Function CreateUser(ByVal username As String, ByVal password As String, ByVal email As String, ByVal passwordQuestion As String, ByVal passwordAnswer As String, ByVal isApproved As Boolean, ByVal providerUserKey As Object, ByRef status As System.Web.Security.MembershipCreateStatus) As System.Web.Security.MembershipUser
-        Dim mcs As MembershipProviderService.MembershipCreateStatus
-        Dim res As System.Web.Security.MembershipUser = ConvertUser(_service.CreateUser(_remoteProviderName, _applicationName, username, password, email, passwordQuestion, passwordAnswer, isApproved, providerUserKey, mcs))
+        Dim serviceStatus As MembershipProviderService.MembershipCreateStatus
+        Dim user As System.Web.Security.MembershipUser = ConvertUser(_service.CreateUser(_remoteProviderName, _applicationName, username, password, email, passwordQuestion, passwordAnswer, isApproved, providerUserKey, serviceStatus))
         ' Maps between two distinct enums by member name, for example service
         ' DuplicateUserName to framework DuplicateUserName. A name the framework enum lacks
         ' makes Enum.Parse throw. status is set whether or not a user came back.
-        status = CType([Enum].Parse(GetType(System.Web.Security.MembershipCreateStatus), mcs.ToString), System.Web.Security.MembershipCreateStatus)
-        Return res
+        status = CType([Enum].Parse(GetType(System.Web.Security.MembershipCreateStatus), serviceStatus.ToString), System.Web.Security.MembershipCreateStatus)
+        Return user
     End Function
 
     Public Overrides Function DeleteUser(ByVal username As String, ByVal deleteAllRelatedData As Boolean) As Boolean

@@ -29,7 +29,7 @@ Public Class RoleProvider
     ''' <remarks></remarks>
     Private Sub PrepareConfigFromWebService(ByVal config As System.Collections.Specialized.NameValueCollection)
         'Set remote provider name
-        If config("remoteProviderName") Is Nothing OrElse config("remoteProviderName").ToString.Length = 0 Then
+        If config("remoteProviderName") Is Nothing OrElse config("remoteProviderName").Length = 0 Then
             ' Initialize stops here when remoteProviderName is missing or empty. Every service
             ' call passes this name, and the remote side uses it to pick the provider.
             Throw New Exception("remoteProviderName attribute did not set!")
@@ -38,7 +38,7 @@ Public Class RoleProvider
         End If
 
         'Set Target Url
-        If config("roleProviderUri") IsNot Nothing AndAlso config("roleProviderUri").ToString.Length > 0 Then
+        If config("roleProviderUri") IsNot Nothing AndAlso config("roleProviderUri").Length > 0 Then
             ' roleProviderUri is optional. Without it, the service proxy keeps the URL it was
             ' created with.
             _service.Url = config("roleProviderUri")
@@ -70,7 +70,7 @@ Public Class RoleProvider
 
         ' An empty name falls back to "/", and both the field and config are set so the base class
         ' and the service calls use the same name.
-        If config("applicationname").ToString.Length = 0 Then
+        If config("applicationname").Length = 0 Then
             _applicationName = "/"
             config("applicationname") = "/"
         Else

@@ -33,8 +33,7 @@ Public Class CreateUser
         ' name, such as DuplicateUserName.
         Dim Status As MembershipCreateStatus
         Try
-            Dim UserR As MembershipUser
-            UserR = Membership.CreateUser(txtUsername.Text, txtPassword.Text, txtEmail.Text, txtSecQuestion.Text, txtSecAnswer.Text, chkApproved.Checked, Status)
+            Membership.CreateUser(txtUsername.Text, txtPassword.Text, txtEmail.Text, txtSecQuestion.Text, txtSecAnswer.Text, chkApproved.Checked, Status)
             Select Case Status
                 Case MembershipCreateStatus.Success
                     Prompt("User created successfuly!", UserControlPromptTypes.Successful)
@@ -81,8 +80,8 @@ Public Class CreateUser
     Protected Sub btnAddRoles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddRoles.Click
         Try
             Dim RolesToAdd As String = ""
-            For Each Items As RepeaterItem In rptRoles.Items
-                Dim CurrentChk As CheckBox = CType(Items.FindControl("chkRole"), CheckBox)
+            For Each item As RepeaterItem In rptRoles.Items
+                Dim CurrentChk As CheckBox = CType(item.FindControl("chkRole"), CheckBox)
                 If CurrentChk.Checked Then
                     RolesToAdd &= CurrentChk.Text & ";"
                 End If

@@ -17,7 +17,6 @@ Partial Public Class Providers
     Private Sub PrepareRoleProvider()
         Me.drpRoleProviders.Items.Clear()
         For Each prov As RoleProvider In Roles.Providers
-            Dim li As New System.Web.UI.WebControls.ListItem(prov.ApplicationName, prov.ApplicationName)
             Me.drpRoleProviders.Items.Add(prov.ApplicationName)
             If Roles.ApplicationName = prov.ApplicationName Then
                 Me.drpRoleProviders.SelectedValue = prov.ApplicationName

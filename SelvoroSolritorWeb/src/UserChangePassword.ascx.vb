@@ -6,7 +6,7 @@ Partial Public Class UserChangePassword
     Public ReadOnly Property RequestedUsername() As String
         Get
             If Request.QueryString("username") IsNot Nothing Then
-                Return Request.QueryString("username").ToString
+                Return Request.QueryString("username")
             End If
             Return ""
         End Get
@@ -27,8 +27,7 @@ Partial Public Class UserChangePassword
         Else
             Try
                 Dim user As MembershipUser = Membership.GetUser(RequestedUsername)
-                Dim result As Boolean = user.ChangePassword(Me.txtOldPassword.Text, Me.txtNewPassword.Text)
-                If result = True Then
+                If user.ChangePassword(Me.txtOldPassword.Text, Me.txtNewPassword.Text) Then
                     Prompt("Password has been changed successfuly!", UserControlPromptTypes.Successful)
                 Else
                     Prompt("Old Password is not correct!", UserControlPromptTypes.Alert)

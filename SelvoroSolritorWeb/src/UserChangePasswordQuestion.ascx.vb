@@ -7,7 +7,7 @@ Partial Public Class UserChangePasswordQuestion
     Public ReadOnly Property RequestedUsername() As String
         Get
             If Request.QueryString("username") IsNot Nothing Then
-                Return Request.QueryString("username").ToString
+                Return Request.QueryString("username")
             End If
             Return ""
         End Get
@@ -31,8 +31,7 @@ Partial Public Class UserChangePasswordQuestion
         Else
             Try
                 Dim user As MembershipUser = Membership.GetUser(RequestedUsername)
-                Dim result As Boolean = user.ChangePasswordQuestionAndAnswer(Me.txtCurrentPassword.Text, Me.txtPasswordQuestion.Text, Me.txtPasswordAnswer.Text)
-                If result = True Then
+                If user.ChangePasswordQuestionAndAnswer(Me.txtCurrentPassword.Text, Me.txtPasswordQuestion.Text, Me.txtPasswordAnswer.Text) Then
                     Prompt("Password Question and Answer has beedn changed successfuly!", UserControlPromptTypes.Successful)
                 Else
                     Prompt("The password is not correct!", UserControlPromptTypes.Alert)

@@ -6,7 +6,7 @@ Partial Public Class UserGetPassword
     Public ReadOnly Property RequestedUsername() As String
         Get
             If Request.QueryString("username") IsNot Nothing Then
-                Return Request.QueryString("username").ToString
+                Return Request.QueryString("username")
             End If
             Return ""
         End Get

@@ -11,7 +11,7 @@ Partial Class ViewUserDetail
     Public ReadOnly Property RequestedUsername() As String
         Get
             If (Not Request.QueryString("username") Is Nothing) Then
-                Return Request.QueryString("username").ToString()
+                Return Request.QueryString("username")
             Else
                 Return ""
             End If
@@ -43,8 +43,7 @@ Partial Class ViewUserDetail
                 ' Filled before rptRoles.DataBind, because IsUserInRole reads this table while the
                 ' items bind.
                 For iCount As Integer = 0 To roleNames.Length - 1
-                    Dim role As String = roleNames(iCount)
-                    userRoles.Add(role, "")
+                    userRoles.Add(roleNames(iCount), "")
                 Next
 
                 chkIsApproved.Checked = user.IsApproved

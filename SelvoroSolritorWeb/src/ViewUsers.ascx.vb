@@ -7,12 +7,12 @@ Partial Public Class ViewUsers
     Public Overrides Sub Rebind()
         Try
             ' Non-numeric drop-down values make CInt throw, and the Catch below reports it.
-            Dim t As MembershipUserCollection = GetMembershipUserCollection(txtUsername.Text, txtEmail.Text, txtComment.Text, txtPasswordQuestion.Text, CInt(drpIsOnline.SelectedValue), CInt(drpIsApproved.SelectedValue), CInt(drpIsLockedOut.SelectedValue), rngCreationDate.FromDate, rngCreationDate.ToDate, rngLastLogin.FromDate, rngLastLogin.ToDate, rngLastActivity.FromDate, rngLastActivity.ToDate, rngLastLockedOut.FromDate, rngLastLockedOut.ToDate, rngLastPasswordChange.FromDate, rngLastPasswordChange.ToDate)
-            If t.Count > 0 Then
+            Dim users As MembershipUserCollection = GetMembershipUserCollection(txtUsername.Text, txtEmail.Text, txtComment.Text, txtPasswordQuestion.Text, CInt(drpIsOnline.SelectedValue), CInt(drpIsApproved.SelectedValue), CInt(drpIsLockedOut.SelectedValue), rngCreationDate.FromDate, rngCreationDate.ToDate, rngLastLogin.FromDate, rngLastLogin.ToDate, rngLastActivity.FromDate, rngLastActivity.ToDate, rngLastLockedOut.FromDate, rngLastLockedOut.ToDate, rngLastPasswordChange.FromDate, rngLastPasswordChange.ToDate)
+            If users.Count > 0 Then
                 rptUsers.Visible = True
-                rptUsers.DataSource = t
+                rptUsers.DataSource = users
                 rptUsers.DataBind()
-                Prompt(t.Count & " user found!", UserControlPromptTypes.Successful)
+                Prompt(users.Count & " user found!", UserControlPromptTypes.Successful)
             Else
                 rptUsers.Visible = False
                 Prompt("No user found!", UserControlPromptTypes.Successful)
@@ -28,8 +28,7 @@ Partial Public Class ViewUsers
         If TypeOf sender Is System.Web.UI.Control AndAlso CType(sender, System.Web.UI.Control).ID = "btnDelete" Then
             Dim username As String = CType(sender, System.Web.UI.WebControls.ImageButton).CommandArgument
             Try
-                Dim deleted As Boolean = Membership.DeleteUser(username)
-                If deleted Then
+                If Membership.DeleteUser(username) Then
                     Prompt("User " & username & " deleted successfuly!", UserControlPromptTypes.Successful)
                     NotifyUpdate(sender, e)
                     ' The search reruns with the current filters, so the deleted account drops out
@@ -120,8 +119,8 @@ Partial Public Class ViewUsers
                 ' every user.
                 If rolesOfUser.Length = 0 AndAlso chkUsersWithoutRoles.Checked Then found = True
 
-                For Each str As String In rolesOfUser
-                    If selectedRoles.ContainsKey(str) Then
+                For Each role As String In rolesOfUser
+                    If selectedRoles.ContainsKey(role) Then
                         found = True
                         Exit For
                     End If
@@ -140,8 +139,8 @@ Partial Public Class ViewUsers
         ' Removal happens after the loop because changing the collection inside the For Each over
         ' it would throw. Each user goes into usersToBeRemoved at most once, since the ElseIf
         ' chain adds on one branch only.
-        For Each str As String In usersToBeRemoved.Keys
-            users.Remove(str)
+        For Each name As String In usersToBeRemoved.Keys
+            users.Remove(name)
         Next
 
         Return users

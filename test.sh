@@ -9,7 +9,7 @@ trap './start.sh stop' EXIT
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 tests=tests/Security.Tests/bin/Debug/net48/Security.Tests.dll
-# The Providers screen (W2) switches the site's application for the rest of its run, so the
+# The Providers screen switches the site's application for the rest of its run, so the
 # tests tagged Phase=Last run after all the others.
 # Mono can abort its timer thread while exiting and then exit non-zero after every test passed,
 # so a phase passes on the summary that the runner prints once it has finished, with no error

@@ -2,7 +2,7 @@ Imports System.Collections.Specialized
 Imports System.Web.Security
 Imports Xunit
 
-''' <summary>Jobs C1 and C2: the admin site's providers, initialised as its web.config does.</summary>
+''' <summary>The admin site's providers, initialised as its web.config does.</summary>
 Public Class ClientProviderTests
 
     Private Shared Function Config(ParamArray pairs() As String) As NameValueCollection
@@ -14,7 +14,7 @@ Public Class ClientProviderTests
     End Function
 
     <Fact>
-    Public Sub C1_MembershipProviderTakesTheServiceSettingsAndForwards()
+    Public Sub MembershipProviderTakesTheServiceSettingsAndForwards()
         Dim provider As New Selvoro.Solritor.Web.MembershipProvider
         provider.Initialize("PortalClient", Config("remoteProviderName", "PortalMembership", "minRequiredPasswordLength", "1"))
         Assert.Equal(7, provider.MinRequiredPasswordLength)
@@ -22,7 +22,7 @@ Public Class ClientProviderTests
         Assert.True(provider.RequiresUniqueEmail)
         Assert.Equal(MembershipPasswordFormat.Clear, provider.PasswordFormat)
 
-        Dim name As String = Unique("c1")
+        Dim name As String = Unique("client")
         Dim status As MembershipCreateStatus
         provider.CreateUser(name, "portal77", name & "@example.org", "q", "a", True, Nothing, status)
         Assert.Equal(MembershipCreateStatus.Success, status)
@@ -41,12 +41,12 @@ Public Class ClientProviderTests
     End Sub
 
     <Fact>
-    Public Sub C2_RoleProviderTakesTheServiceSettingsAndForwards()
+    Public Sub RoleProviderTakesTheServiceSettingsAndForwards()
         Dim provider As New Selvoro.Solritor.Web.RoleProvider
         provider.Initialize("PortalRolesClient", Config("remoteProviderName", "PortalRoles", "applicationName", "/Local"))
         Assert.Equal("/Local", provider.ApplicationName)
 
-        Dim role As String = Unique("c2")
+        Dim role As String = Unique("clientrole")
         provider.CreateRole(role)
         provider.AddUsersToRoles(New String() {"someone"}, New String() {role})
         Assert.True(provider.IsUserInRole("someone", role))

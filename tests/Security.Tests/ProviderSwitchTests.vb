@@ -2,21 +2,21 @@ Imports System.Text.RegularExpressions
 Imports Xunit
 
 ''' <summary>
-''' Job W2. Choosing an application changes the site's providers for the rest of its run, so
-''' test.sh runs this (Phase=Last) after every other test.
+''' The Providers screen. Choosing an application changes the site's providers for the rest of
+''' its run, so test.sh runs this (Phase=Last) after every other test.
 ''' </summary>
 <Trait("Phase", "Last")>
 Public Class ProviderSwitchTests
 
     <Fact>
-    Public Sub W02_ProvidersSwitchTheApplicationAndTheOtherScreensRebind()
+    Public Sub ProvidersSwitchTheApplicationAndTheOtherScreensRebind()
         Dim page As New WebForm("Default.aspx")
         For Each list As String In New String() {"drpMembershipProviders", "drpRoleProviders"}
             Dim options As String = Regex.Match(page.Html, "id=""[^""]*" & list & """>(.*?)</select>", RegexOptions.Singleline).Value
             Assert.Contains("<option selected=""selected"" value=""/Security"">/Security</option>", options)
             Assert.Contains("<option value=""/Portal"">/Portal</option>", options)
         Next
-        NewUser(Unique("w2"), "portal77", "/Portal")
+        NewUser(Unique("portal"), "portal77", "/Portal")
         Dim portalUsers As Integer
         Membership.GetAllUsers(Members, "/Portal", 0, 1, portalUsers)
 

@@ -4,12 +4,12 @@ Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Jobs S1-S7: the two ASMX services, called as their clients call them.</summary>
+''' <summary>The two ASMX services, called as their clients call them.</summary>
 Public Class ServiceTests
 
     <Fact>
-    Public Sub S1_CreateUserReportsItsStatusAndCanBeLookedUp()
-        Dim name As String = Unique("s1")
+    Public Sub CreateUserReportsItsStatusAndCanBeLookedUp()
+        Dim name As String = Unique("lookup")
         Dim user As MembershipUser = NewUser(name)
         Assert.IsType(Of Guid)(user.ProviderUserKey)
 
@@ -23,8 +23,8 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub S2_ListsAndSearchesUsersPageByPage()
-        Dim prefix As String = Unique("s2")
+    Public Sub ListsAndSearchesUsersPageByPage()
+        Dim prefix As String = Unique("search")
         For Each suffix As String In New String() {"a", "b", "c"}
             NewUser(prefix & suffix)
         Next
@@ -40,8 +40,8 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub S3_CredentialsChangeAndAreChecked()
-        Dim name As String = Unique("s3")
+    Public Sub CredentialsChangeAndAreChecked()
+        Dim name As String = Unique("login")
         NewUser(name, "first1")
         Assert.True(Membership.ValidateUser(Members, App, name, "first1"))
         Assert.False(Membership.ValidateUser(Members, App, name, "wrong1"))
@@ -61,8 +61,8 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub S4_UpdatedUserIsStoredAndDeletedUserIsGone()
-        Dim name As String = Unique("s4")
+    Public Sub UpdatedUserIsStoredAndDeletedUserIsGone()
+        Dim name As String = Unique("update")
         Dim user As MembershipUser = NewUser(name)
         user.Email = "changed@example.org"
         user.Comment = "a note"
@@ -80,7 +80,7 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub S5_ProviderSettingsComeFromTheServiceConfiguration()
+    Public Sub ProviderSettingsComeFromTheServiceConfiguration()
         Dim settings As ProviderSetting() = Membership.GetProviderSettings("PortalMembership", "/Portal")
         Assert.Equal(7, CInt(Setting(settings, "minrequiredpasswordlength")))
         Assert.Equal(True, Setting(settings, "requiresuniqueemail"))
@@ -105,23 +105,23 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
-    Public Sub S6_RolesAreCreatedAndDeletedButNotWhilePopulated()
-        Dim role As String = NewRole("s6")
+    Public Sub RolesAreCreatedAndDeletedButNotWhilePopulated()
+        Dim role As String = NewRole("role")
         Assert.True(Roles.RoleExists(RoleStore, App, role))
         Assert.Contains(role, Roles.GetAllRoles(RoleStore, App))
         Assert.True(Roles.DeleteRole(RoleStore, App, role, True))
         Assert.False(Roles.RoleExists(RoleStore, App, role))
 
-        Dim populated As String = NewRole("s6", Unique("member"))
+        Dim populated As String = NewRole("role", Unique("member"))
         Assert.Throws(Of SoapException)(Function() Roles.DeleteRole(RoleStore, App, populated, True))
         Assert.True(Roles.RoleExists(RoleStore, App, populated))
     End Sub
 
     <Fact>
-    Public Sub S7_UsersJoinAndLeaveRoles()
+    Public Sub UsersJoinAndLeaveRoles()
         Dim ann As String = Unique("ann")
         Dim bob As String = Unique("bob")
-        Dim role As String = NewRole("s7", ann, bob)
+        Dim role As String = NewRole("team", ann, bob)
 
         Assert.True(Roles.IsUserInRole(RoleStore, App, ann, role))
         Assert.Equal(New String() {role}, Roles.GetRolesForUser(RoleStore, App, ann))

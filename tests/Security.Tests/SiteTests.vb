@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 Imports Xunit
 
-''' <summary>Jobs W1 and W3-W14: the admin site in use, over HTTP, against the running service.</summary>
+''' <summary>The admin site in use, over HTTP, against the running service.</summary>
 Public Class SiteTests
 
     Private Shared Function Count(ByVal page As WebForm, ByVal label As String) As Integer
@@ -13,10 +13,10 @@ Public Class SiteTests
     End Function
 
     <Fact>
-    Public Sub W01_OverviewCountsWhatTheServiceStores()
+    Public Sub OverviewCountsWhatTheServiceStores()
         Dim before As New WebForm("Default.aspx")
-        NewRole("w1")
-        NewUser(Unique("w1"))
+        NewRole("overview")
+        NewUser(Unique("overview"))
         Dim after As New WebForm("Default.aspx")
         Assert.Equal(Count(before, "RolesCount") + 1, Count(after, "RolesCount"))
         Assert.Equal(Count(before, "UsersCount") + 1, Count(after, "UsersCount"))
@@ -24,7 +24,7 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W03_MembershipSettingsComeFromTheService()
+    Public Sub MembershipSettingsComeFromTheService()
         Dim page As New WebForm("Default.aspx")
         Assert.Equal("Minimum Required Password Length: 5", page.Text("OverviewUsers1_MinRequiredPasswordLength"))
         Assert.Equal("Maximum Invalid Password Attempts: 5", page.Text("OverviewUsers1_MaxInvalidPasswordAttempts"))
@@ -33,19 +33,19 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W04_RoleSettingsComeFromTheService()
+    Public Sub RoleSettingsComeFromTheService()
         Dim page As New WebForm("Default.aspx")
         Assert.Equal("Application Name: /Security", page.Text("OverviewRoles1_ApplicationName"))
         Assert.Equal("Enabled: True", page.Text("OverviewRoles1_Enabled"))
     End Sub
 
     <Fact>
-    Public Sub W05_CreateRoleAddsRolesAndRefusesEmptyOrExistingNames()
+    Public Sub CreateRoleAddsRolesAndRefusesEmptyOrExistingNames()
         Dim page As New WebForm("Default.aspx")
         Dim rolesBefore As Integer = Count(page, "RolesCount")
         Dim created As New List(Of String)
         For i As Integer = 1 To 2
-            created.Add(Unique("w5"))
+            created.Add(Unique("newrole"))
             page.SetValue("CreateRole1$txtRoleName", created.Last())
             page.Click("CreateRole1$btnCreateRole")
             Assert.Contains(Prompt("success", "Role: " & created.Last() & " created successfully!"), page.Html)
@@ -65,9 +65,9 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W06_ViewRolesCountsMembersAndDeletesOnlyEmptyRoles()
-        Dim emptyRole As String = NewRole("w6")
-        Dim fullRole As String = NewRole("w6", Unique("member"))
+    Public Sub ViewRolesCountsMembersAndDeletesOnlyEmptyRoles()
+        Dim emptyRole As String = NewRole("role")
+        Dim fullRole As String = NewRole("role", Unique("member"))
         Dim page As New WebForm("Default.aspx")
         Assert.Matches("<td>" & fullRole & "</td>\s*<td>1</td>", page.Html)
         Assert.Matches("<td>" & emptyRole & "</td>\s*<td>0</td>", page.Html)
@@ -83,11 +83,11 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W07_ViewRoleMembersListsTheUsersOfARole()
+    Public Sub ViewRoleMembersListsTheUsersOfARole()
         Dim ann As String = Unique("ann")
         Dim bob As String = Unique("bob")
-        Dim role As String = NewRole("w7", ann, bob)
-        Dim emptyRole As String = NewRole("w7")
+        Dim role As String = NewRole("team", ann, bob)
+        Dim emptyRole As String = NewRole("team")
         Dim page As New WebForm("Default.aspx")
 
         page.SetValue("ViewRoleMembers1$drpRoles", role)
@@ -102,10 +102,10 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W08_CreateUserValidatesCreatesAndAssignsRoles()
-        Dim first As String = NewRole("w8")
-        Dim second As String = NewRole("w8")
-        Dim name As String = Unique("w8")
+    Public Sub CreateUserValidatesCreatesAndAssignsRoles()
+        Dim first As String = NewRole("choice")
+        Dim second As String = NewRole("choice")
+        Dim name As String = Unique("newuser")
         Dim page As New WebForm("Default.aspx")
         page.SetValue("CreateUser1$txtUsername", name)
         page.SetValue("CreateUser1$txtPassword", "secret1")
@@ -137,11 +137,11 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W09_ViewUsersSearchesByNameAndRoleAndDeletes()
-        Dim prefix As String = Unique("w9")
+    Public Sub ViewUsersSearchesByNameAndRoleAndDeletes()
+        Dim prefix As String = Unique("search")
         NewUser(prefix & "ann")
         NewUser(prefix & "bob")
-        Dim role As String = NewRole("w9", prefix & "ann")
+        Dim role As String = NewRole("team", prefix & "ann")
         Dim page As New WebForm("Default.aspx")
 
         page.SetValue("ViewUsers1$txtUsername", prefix)
@@ -170,11 +170,11 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W10_ViewUserDetailSavesApprovalEmailCommentAndRoles()
-        Dim name As String = Unique("w10")
+    Public Sub ViewUserDetailSavesApprovalEmailCommentAndRoles()
+        Dim name As String = Unique("detail")
         NewUser(name)
-        Dim droppedRole As String = NewRole("w10", name)
-        Dim addedRole As String = NewRole("w10")
+        Dim droppedRole As String = NewRole("role", name)
+        Dim addedRole As String = NewRole("role")
         Dim page As New WebForm("User.aspx?username=" & name)
         Assert.Contains("value=""" & name & "@example.org""", page.Html)
 
@@ -198,8 +198,8 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W11_UserChangePasswordNeedsTheOldPassword()
-        Dim name As String = Unique("w11")
+    Public Sub UserChangePasswordNeedsTheOldPassword()
+        Dim name As String = Unique("password")
         NewUser(name, "first1")
         Dim page As New WebForm("User.aspx?username=" & name)
         For Each old As String In New String() {"wrong1", "first1"}
@@ -220,8 +220,8 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W12_UserChangePasswordQuestionStoresTheNewQuestion()
-        Dim name As String = Unique("w12")
+    Public Sub UserChangePasswordQuestionStoresTheNewQuestion()
+        Dim name As String = Unique("question")
         NewUser(name, "first1")
         Dim page As New WebForm("User.aspx?username=" & name)
         page.SetValue("UserChangePasswordQuestion1$txtCurrentPassword", "first1")
@@ -233,8 +233,8 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W13_UserGetPasswordShowsTheStoredPassword()
-        Dim name As String = Unique("w13")
+    Public Sub UserGetPasswordShowsTheStoredPassword()
+        Dim name As String = Unique("getpass")
         NewUser(name, "kept<42>&")
         Dim page As New WebForm("User.aspx?username=" & name)
         page.Click("UserGetPassword1$btnGetPassword")
@@ -242,8 +242,8 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub W14_UserResetPasswordSetsANewPassword()
-        Dim name As String = Unique("w14")
+    Public Sub UserResetPasswordSetsANewPassword()
+        Dim name As String = Unique("reset")
         NewUser(name, "first1")
         Dim page As New WebForm("User.aspx?username=" & name)
         page.Click("UserResetPassword1$btnResetPassword")
